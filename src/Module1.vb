@@ -1,0 +1,4 @@
+Module Module1
+
+    Public KEY As String
+End Module
